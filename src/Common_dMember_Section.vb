@@ -403,3 +403,40 @@ Public Class _Channel
     Inherits _Isection
 
 End Class
+''' <summary>
+''' A tee has every I-section property.
+''' </summary>
+Public Class _Tee
+    Inherits _Isection
+
+End Class
+''' <summary>
+''' A rectangle reuses the angle's depth and width; its thickness is not used.
+''' </summary>
+Public Class _Rectangle
+    Inherits _Angle
+
+End Class
+''' <summary>
+''' A circular section adds a diameter to the angle's fields; its depth, width and thickness are
+''' not used.
+''' </summary>
+Public Class _CircularSection
+    Inherits _Angle
+    Dim dDiameter As Double
+    Property Diameter
+        Get
+            Diameter = dDiameter
+        End Get
+        Set(ByVal value)
+            dDiameter = value
+        End Set
+    End Property
+End Class
+''' <summary>
+''' A tube is a circular section with the angle's thickness as its wall thickness.
+''' </summary>
+Public Class _Tube
+    Inherits _CircularSection
+
+End Class
