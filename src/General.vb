@@ -84,10 +84,10 @@ Public Module General
     ''' "x y z" in millimetres to an offset in Unit.Length.
     ''' </summary>
     Public Function DecodeOffset(ByVal Text As String) As Offset
-        Dim v() As String = Text.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
-        DecodeOffset.X = EncodeLength(DecodeDouble(v(0)))
-        DecodeOffset.Y = EncodeLength(DecodeDouble(v(1)))
-        DecodeOffset.Z = EncodeLength(DecodeDouble(v(2)))
+        Dim Millimetres As _Direction = DecodeDirection(Text)
+        DecodeOffset.X = EncodeLength(Millimetres.X)
+        DecodeOffset.Y = EncodeLength(Millimetres.Y)
+        DecodeOffset.Z = EncodeLength(Millimetres.Z)
     End Function
 
     Public Function DecodeDirection(ByVal Text As String) As _Direction
