@@ -33,7 +33,7 @@ Partial Class _MainForm
     Public WithEvents MPD2STPROHelp As System.Windows.Forms.MenuItem
     Public WithEvents MAbout As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+    Friend WithEvents MRenew As System.Windows.Forms.MenuItem
 
 #Region "Windows Form Designer generated code "
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
@@ -49,7 +49,7 @@ Partial Class _MainForm
         Me.MenuItem1 = New System.Windows.Forms.MenuItem
         Me.MDefaultMat = New System.Windows.Forms.MenuItem
         Me.MHelp = New System.Windows.Forms.MenuItem
-        Me.MenuItem2 = New System.Windows.Forms.MenuItem
+        Me.MRenew = New System.Windows.Forms.MenuItem
         Me.MenuItem8 = New System.Windows.Forms.MenuItem
         Me.MPD2STPROHelp = New System.Windows.Forms.MenuItem
         Me.MAbout = New System.Windows.Forms.MenuItem
@@ -112,13 +112,13 @@ Partial Class _MainForm
         'MHelp
         '
         Me.MHelp.Index = 2
-        Me.MHelp.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem2, Me.MenuItem8, Me.MPD2STPROHelp, Me.MAbout})
+        Me.MHelp.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MRenew, Me.MenuItem8, Me.MPD2STPROHelp, Me.MAbout})
         Me.MHelp.Text = "&Help"
         '
-        'MenuItem2
+        'MRenew
         '
-        Me.MenuItem2.Index = 0
-        Me.MenuItem2.Text = "Renew / Repair Activation key"
+        Me.MRenew.Index = 0
+        Me.MRenew.Text = "Renew / Repair Activation key"
         '
         'MenuItem8
         '

@@ -65,7 +65,7 @@ Public Class _MainForm
         Process.Start(VB6.GetPath() + "\manuals\PD2STPRO.pdf")
     End Sub
 
-    Private Sub MenuItem2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
+    Private Sub MRenew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MRenew.Click
         Install.ShowDialog()
     End Sub
 End Class
